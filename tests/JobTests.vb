@@ -48,6 +48,13 @@ Public Class JobTests
         Next
     End Sub
 
+    ' OK in the confirm box, then the file dialog.
+    Private Sub Confirm()
+        WaitFor("^Message$")
+        Keys("{Return}")
+        WaitFor("^File name:$")
+    End Sub
+
     Private Sub AssertEnds()
         Assert.True(App.WaitForExit(20000), "the program did not end")
     End Sub
@@ -56,9 +63,7 @@ Public Class JobTests
     Public Sub StartCallReferenceConvertAndCancel()
         Start(GoodLog)
         Keys("ha1", "{Return}", "habcd", "{Return}", "ha1ab/p", "{Return}", "hg", "{space}", "ma", "000", "001")
-        WaitFor("^Message$")
-        Keys("{Return}")
-        WaitFor("^File name:$")
+        Confirm()
         Keys(Path.Combine(WorkDir, "log.adi"), "{Return}")
         WaitFor("^2 QSO")
         Assert.Equal(
@@ -80,9 +85,7 @@ Public Class JobTests
     Public Sub ConversionErrorsEndTheProgram()
         Start(GoodLog)
         Keys("ha1ab", "{Return}", "hg", "{Return}", "ma001")
-        WaitFor("^Message$")
-        Keys("{Return}")
-        WaitFor("^File name:$")
+        Confirm()
         Keys("{Escape}")
         WaitFor("^File converter$")
         Keys("{Return}")
@@ -90,9 +93,7 @@ Public Class JobTests
 
         Start("<CALL:5>HA1AB <EOR>" & vbCrLf)
         Keys("ha1ab", "{Return}", "hg", "{Return}", "ma001")
-        WaitFor("^Message$")
-        Keys("{Return}")
-        WaitFor("^File name:$")
+        Confirm()
         Keys(Path.Combine(WorkDir, "log.adi"), "{Return}")
         WaitFor("^File converter$")
         Keys("{Return}")
