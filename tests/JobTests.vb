@@ -31,12 +31,11 @@ Public Class JobTests
         End Using
     End Function
 
-    ' Polls, bounded, until a shown window's name matches the pattern (or, when gone, none does)
-    ' and returns its id.
-    Private Function WaitFor(pattern As String, Optional gone As Boolean = False) As String
+    ' Polls, bounded, until a shown window's name matches the pattern and returns its id.
+    Private Function WaitFor(pattern As String) As String
         For i = 1 To 200
             Dim id = Xdo("search --onlyvisible --name '" & pattern & "'").Split(ChrW(10))(0)
-            If (id = "") = gone Then Return id
+            If id <> "" Then Return id
             Threading.Thread.Sleep(100)
         Next
         Throw New TimeoutException(pattern)
