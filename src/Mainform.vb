@@ -182,6 +182,7 @@ Public Class Mainform
         Dim i As Integer
         Dim iResponse As Integer
         Dim YourRef As String
+        Dim InHeader As Boolean
 50:
         ' The conversion starts only once the suffix has three digits; "000" is cleared and
         ' refused.
@@ -252,10 +253,15 @@ Public Class Mainform
         For i = 1 To Len(PString)
             Mid(PString, i, 1) = UCase(Mid(PString, i, 1))
         Next
-        ' Header lines are skipped until an uppercased line equals "<EOH>". With no such line,
-        ' LineInput reads past the end and the error handler at 400 runs.
-        If PString <> "<EOH>" Then GoTo 100
-        PString = ""
+        ' A file whose first character is "<" has no header. Otherwise lines are skipped until an
+        ' uppercased line holds "<EOH>", and what follows it on that line is kept. With no such
+        ' line, LineInput reads past the end and the error handler at 400 runs.
+        If InStr(PString, "<EOH>") > 0 Then
+            PString = Mid(PString, InStr(PString, "<EOH>") + 5)
+        ElseIf Mid(PString, 1, 1) <> "<" Or InHeader Then
+            InHeader = True
+            GoTo 100
+        End If
 200:
         If EOF(1) Then GoTo 250
         DString = LineInput(1)
@@ -263,33 +269,32 @@ Public Class Mainform
             Mid(DString, i, 1) = UCase(Mid(DString, i, 1))
         Next
         PString = PString & DString
-        ' Lines are joined with no separator, and a line break is added only after a line holding
-        ' <EOR>, so mytemp.txt ends up with one whole record per line.
-        If InStr(DString, "<EOR>") > 0 Then PString = PString & vbCrLf
+        ' Lines are joined with no separator, and a line break is added after each <EOR> when
+        ' mytemp.txt is written, so it ends up with one whole record per line.
         ' With Maximum 10000 and Step 5, the bar is full after 2000 steps and stays full after
         ' that.
         ProgressBar1.PerformStep()
         GoTo 200
 250:
-        Print(4, PString)
+        Print(4, Replace(PString, "<EOR>", "<EOR>" & vbCrLf))
         FileClose(4)
         FileOpen(4, "mytemp.txt", OpenMode.Input)
 
 260:
         If EOF(4) Then GoTo 300
         PString = LineInput(4)
-        SZINT_R = "CALL"
+        SZINT_R = "<CALL:"
         VAR_Call_Pos = InStr(PString, SZINT_R)
         If VAR_Call_Pos = 0 Then
             GoTo 300
         End If
-        ' The ADIF length sits after "CALL:": in "<CALL:5>AB1CD" it is at +5 and the value starts
-        ' at +7; a two-digit length pushes the value to +8.
-        VAR_Call = Val(Mid(PString, VAR_Call_Pos + 5))
+        ' The ADIF length sits after "<CALL:": in "<CALL:5>AB1CD" it is at +6 and the value starts
+        ' at +8; a two-digit length pushes the value to +9.
+        VAR_Call = Val(Mid(PString, VAR_Call_Pos + 6))
         If VAR_Call > 9 Then
-            SZINT_R = Mid(PString, VAR_Call_Pos + 8, VAR_Call)
+            SZINT_R = Mid(PString, VAR_Call_Pos + 9, VAR_Call)
         Else
-            SZINT_R = Mid(PString, VAR_Call_Pos + 7, VAR_Call)
+            SZINT_R = Mid(PString, VAR_Call_Pos + 8, VAR_Call)
         End If
 
         VAR_Time_Off_Mezo = "TIME_ON"
@@ -323,10 +328,10 @@ Public Class Mainform
         End Select
         VAR_Freq_Mezo = VAR_Freq_Mezo & "MHz"
 
-        VAR_Mode_Mezo = "MODE"
+        VAR_Mode_Mezo = "<MODE:"
         VAR_Mode_Pos = InStr(PString, VAR_Mode_Mezo)
-        VAR_Mode = Val(Mid(PString, VAR_Mode_Pos + 5, 1))
-        VAR_Mode_Mezo = Mid(PString, VAR_Mode_Pos + 7, VAR_Mode)
+        VAR_Mode = Val(Mid(PString, VAR_Mode_Pos + 6, 1))
+        VAR_Mode_Mezo = Mid(PString, VAR_Mode_Pos + 8, VAR_Mode)
         VAR_DATE_Mezo = "QSO_DATE"
         VAR_Date_Pos = InStr(PString, VAR_DATE_Mezo)
         VAR_Date = Val(Mid(PString, VAR_Date_Pos + 9, 1))

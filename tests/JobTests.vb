@@ -54,6 +54,20 @@ Public Class JobTests
         WaitFor("^File name:$")
     End Sub
 
+    ' Converts the log for HA1AB/P on HG/MA-001, waits for the count and returns the rows.
+    Private Function Convert(log As String, count As Integer) As String
+        Start(log)
+        Keys("ha1ab/p", "{Return}", "hg", "{Return}", "ma001")
+        Confirm()
+        Keys(Path.Combine(WorkDir, "log.adi"), "{Return}")
+        WaitFor("^" & count & " QSO")
+        Return File.ReadAllText(Path.Combine(WorkDir, "ha1ab_p_ma001.txt"))
+    End Function
+
+    Private Shared Function Row(ParamArray cells As String()) As String
+        Return String.Join(vbTab, {"V2", "HA1AB/P", "HG/MA-001"}.Concat(cells)) & vbCrLf
+    End Function
+
     Private Sub AssertEnds()
         Assert.True(App.WaitForExit(20000), "the program did not end")
     End Sub
@@ -90,7 +104,7 @@ Public Class JobTests
         Keys("{Return}")
         AssertEnds()
 
-        Start("<CALL:5>HA1AB <EOR>" & vbCrLf)
+        Start("Test log" & vbCrLf & "<CALL:5>HA1AB <EOR>" & vbCrLf)
         Keys("ha1ab", "{Return}", "hg", "{Return}", "ma001")
         Confirm()
         Keys(Path.Combine(WorkDir, "log.adi"), "{Return}")
@@ -98,6 +112,20 @@ Public Class JobTests
         Keys("{Return}")
         AssertEnds()
         Assert.Equal({"log.adi"}, Directory.GetFiles(WorkDir).Select(AddressOf Path.GetFileName))
+    End Sub
+
+    <Fact>
+    Public Sub HeaderEndsAndRecordsAnywhereOnALine()
+        ' <EOH> and two records share a line; the station's call stands before the worked call.
+        Assert.Equal(Row("21/03/14", "10:15", "7MHz", "CW", "OE/K2X", "") & Row("22/03/14", "09:05", "14MHz", "SSB", "DL1ZZ", ""),
+            Convert("Test log <eoh> <STATION_CALLSIGN:7>HA1AB/P <CALL:6>OE/K2X <QSO_DATE:8>20140321 <TIME_ON:4>1015 <FREQ:5>7.032 <MODE:2>CW <EOR> " &
+                    "<CALL:5>DL1ZZ <QSO_DATE:8>20140322 <TIME_ON:4>0905 <FREQ:6>14.250 <MODE:3>SSB <EOR>  " & vbCrLf, 2))
+        App.Kill()
+        App.WaitForExit()
+
+        ' A file whose first character is "<" has no header.
+        Assert.Equal(Row("21/03/14", "10:15", "7MHz", "CW", "OE/K2X", ""),
+            Convert("<CALL:6>OE/K2X <QSO_DATE:8>20140321 <TIME_ON:4>1015 <FREQ:5>7.032 <MODE:2>CW <EOR>" & vbCrLf, 1))
     End Sub
 
     <Fact>
