@@ -38,7 +38,7 @@ Public Class Mainform
         If Asc(e.KeyChar) > Asc("Z") Then
             nop = nop + 1
         End If
-        If Asc(e.KeyChar) < 48 Then
+        If Asc(e.KeyChar) < 48 And Asc(e.KeyChar) <> Keys.Back Then
             nop = nop + 1
         End If
         If Asc(e.KeyChar) > 57 And Asc(e.KeyChar) < 65 Then
@@ -63,7 +63,7 @@ Public Class Mainform
 
     Private Sub RefPX_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles RefPX.KeyPress
         e.KeyChar = UCase(e.KeyChar)
-        If Asc(e.KeyChar) < Asc("A") Then
+        If Asc(e.KeyChar) < Asc("A") And Asc(e.KeyChar) <> Keys.Back Then
             e.KeyChar = Chr(0)
             Beep()
         End If
@@ -150,7 +150,7 @@ Public Class Mainform
             e.KeyChar = Chr(0)
             Beep()
         End If
-        If Asc(e.KeyChar) < Asc("0") Then
+        If Asc(e.KeyChar) < Asc("0") And Asc(e.KeyChar) <> Keys.Back Then
             e.KeyChar = Chr(0)
             Beep()
         End If
