@@ -79,9 +79,7 @@ Public Class JobTests
         Confirm()
         Keys(Path.Combine(WorkDir, "log.adi"), "{Return}")
         WaitFor("^2 QSO")
-        Assert.Equal(
-            "V2" & vbTab & "HA1AB/P" & vbTab & "HG/MA-001" & vbTab & "21/03/14" & vbTab & "10:15" & vbTab & "14MHz" & vbTab & "CW" & vbTab & "HA1AB" & vbTab & "BUDAPEST" & vbCrLf &
-            "V2" & vbTab & "HA1AB/P" & vbTab & "HG/MA-001" & vbTab & "22/03/14" & vbTab & "09:05" & vbTab & "3.5MHz" & vbTab & "SSB" & vbTab & "OE/K2X" & vbTab & "WIEN-MITTE" & vbCrLf,
+        Assert.Equal(Row("21/03/14", "10:15", "14MHz", "CW", "HA1AB", "BUDAPEST") & Row("22/03/14", "09:05", "3.5MHz", "SSB", "OE/K2X", "WIEN-MITTE"),
             File.ReadAllText(Path.Combine(WorkDir, "ha1ab_p_ma001.txt")))
         Assert.False(File.Exists(Path.Combine(WorkDir, "mytemp.txt")))
 
