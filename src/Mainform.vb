@@ -161,17 +161,17 @@ Public Class Mainform
     End Sub
 
     Private Sub RefSX_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RefSX.TextChanged
-        Dim VAR_Time_On As Integer
-        Dim VAR_Call, VAR_Call_Pos, VAR_Call_up, VAR_Call_Up_Pos As Integer
-        Dim VAR_Freq As Integer
+        Dim VAR_Time_On_Pos As Integer
+        Dim VAR_Call, VAR_Call_Pos, VAR_QTH, VAR_QTH_Pos As Integer
+        Dim VAR_Freq_Pos As Integer
         Dim VAR_Mode, VAR_Mode_Pos As Integer
         Dim VAR_Date, VAR_Date_Pos, VAR_Date_End As Integer
-        Dim SZINT_R As String
-        Dim SZEPSZOMB As String
+        Dim VAR_Call_Mezo As String
+        Dim Separator As String
         Dim VAR_DATE_Mezo As String
-        Dim VAR_Time_Off_Mezo As String
+        Dim VAR_Time_On_Mezo As String
         Dim VAR_Freq_Mezo As String
-        Dim VAR_Freq_Freq As Integer
+        Dim VAR_Freq As Integer
         Dim VAR_Mode_Mezo As String
         Dim VAR_Freq_Mezo_Int As Integer
         Dim VAR_Freq_Mezo_End As Integer
@@ -206,7 +206,7 @@ Public Class Mainform
         OpenAdiDialog.FilterIndex = 1
         OpenAdiDialog.FileName = "ADI files"
         Sotanum = 1
-        SZEPSZOMB = vbTab
+        Separator = vbTab
         DString = ""
         If OpenAdiDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ProgressBar1.Visible = True
@@ -283,8 +283,8 @@ Public Class Mainform
 260:
         If EOF(4) Then GoTo 300
         PString = LineInput(4)
-        SZINT_R = "<CALL:"
-        VAR_Call_Pos = InStr(PString, SZINT_R)
+        VAR_Call_Mezo = "<CALL:"
+        VAR_Call_Pos = InStr(PString, VAR_Call_Mezo)
         If VAR_Call_Pos = 0 Then
             GoTo 300
         End If
@@ -292,30 +292,30 @@ Public Class Mainform
         ' at +8; a two-digit length pushes the value to +9.
         VAR_Call = Val(Mid(PString, VAR_Call_Pos + 6))
         If VAR_Call > 9 Then
-            SZINT_R = Mid(PString, VAR_Call_Pos + 9, VAR_Call)
+            VAR_Call_Mezo = Mid(PString, VAR_Call_Pos + 9, VAR_Call)
         Else
-            SZINT_R = Mid(PString, VAR_Call_Pos + 8, VAR_Call)
+            VAR_Call_Mezo = Mid(PString, VAR_Call_Pos + 8, VAR_Call)
         End If
 
-        VAR_Time_Off_Mezo = "TIME_ON"
-        VAR_Time_On = InStr(PString, VAR_Time_Off_Mezo)
+        VAR_Time_On_Mezo = "TIME_ON"
+        VAR_Time_On_Pos = InStr(PString, VAR_Time_On_Mezo)
         ' TIME_ON data starts at +10 after "TIME_ON:4>"; only the first four digits are read, so
         ' HHMMSS becomes "HH:MM".
-        VAR_Time_Off_Mezo = Mid(PString, VAR_Time_On + 10, 2)
-        VAR_Time_Off_Mezo = VAR_Time_Off_Mezo & ":" & Mid(PString, VAR_Time_On + 12, 2)
+        VAR_Time_On_Mezo = Mid(PString, VAR_Time_On_Pos + 10, 2)
+        VAR_Time_On_Mezo = VAR_Time_On_Mezo & ":" & Mid(PString, VAR_Time_On_Pos + 12, 2)
 
-        VAR_Freq = InStr(PString, "FREQ")
-        VAR_Freq_Freq = Val(Mid(PString, VAR_Freq + 5, 1))
+        VAR_Freq_Pos = InStr(PString, "FREQ")
+        VAR_Freq = Val(Mid(PString, VAR_Freq_Pos + 5, 1))
         ' A character other than ">" at +6 means a two-digit length, e.g. "<FREQ:10>14.062000":
         ' six characters are read from +8, and Int gives 14, which becomes "14MHz".
-        If Mid(PString, VAR_Freq + 6, 1) <> ">" Then
+        If Mid(PString, VAR_Freq_Pos + 6, 1) <> ">" Then
             VAR_Freq_Mezo_End = 8
-            VAR_Freq_Freq = 6
+            VAR_Freq = 6
         Else
             VAR_Freq_Mezo_End = 7
         End If
 
-        VAR_Freq_Mezo_Int = Int(Val(Mid(PString, VAR_Freq + VAR_Freq_Mezo_End, VAR_Freq_Freq)))
+        VAR_Freq_Mezo_Int = Int(Val(Mid(PString, VAR_Freq_Pos + VAR_Freq_Mezo_End, VAR_Freq)))
         ' Truncating to whole MHz loses the band name for 1.8 and 3.5, so those two are mapped
         ' back; 1.843 gives 1 and then "1.8MHz".
         Select Case VAR_Freq_Mezo_Int
@@ -351,18 +351,18 @@ Public Class Mainform
         ' YYYYMMDD is rewritten as DD/MM/YY.
         VAR_DATE_Mezo = Mid(VAR_DATE_Mezo, 7, 2) & "/" & Mid(VAR_DATE_Mezo, 5, 2) & "/" & Mid(VAR_DATE_Mezo, 3, 2)
 
-        VAR_Call_Up_Pos = InStr(PString, "QTH")
+        VAR_QTH_Pos = InStr(PString, "QTH")
         ' Val of two characters copes with both "5>" and "12"; the QTH value starts at +6 for a
         ' single-digit length and at +7 for a two-digit one.
-        VAR_Call_up = Val(Mid(PString, VAR_Call_Up_Pos + 4, 2))
-        If VAR_Call_up > 9 Then
-            VAR_QTH_Mezo = Mid(PString, VAR_Call_Up_Pos + 7, VAR_Call_up)
+        VAR_QTH = Val(Mid(PString, VAR_QTH_Pos + 4, 2))
+        If VAR_QTH > 9 Then
+            VAR_QTH_Mezo = Mid(PString, VAR_QTH_Pos + 7, VAR_QTH)
         Else
-            VAR_QTH_Mezo = Mid(PString, VAR_Call_Up_Pos + 6, VAR_Call_up)
+            VAR_QTH_Mezo = Mid(PString, VAR_QTH_Pos + 6, VAR_QTH)
         End If
         ' Print adds no line end, so vbCrLf ends each row. Columns are V2, own call,
         ' Country/RefPX-RefSX, date, time, band, mode, other call, QTH.
-        Print(3, "V2" & SZEPSZOMB & YourCall & SZEPSZOMB & Country.Text & "/" & RefPX.Text & "-" & RefSX.Text & SZEPSZOMB & VAR_DATE_Mezo & SZEPSZOMB & VAR_Time_Off_Mezo & SZEPSZOMB & VAR_Freq_Mezo & SZEPSZOMB & VAR_Mode_Mezo & SZEPSZOMB & SZINT_R & SZEPSZOMB & VAR_QTH_Mezo & vbCrLf)
+        Print(3, "V2" & Separator & YourCall & Separator & Country.Text & "/" & RefPX.Text & "-" & RefSX.Text & Separator & VAR_DATE_Mezo & Separator & VAR_Time_On_Mezo & Separator & VAR_Freq_Mezo & Separator & VAR_Mode_Mezo & Separator & VAR_Call_Mezo & Separator & VAR_QTH_Mezo & vbCrLf)
         ' After the first record, errors jump to 300, so the rows written so far are kept. An
         ' error on the first record goes to 400, which deletes both files and ends the program.
         On Error GoTo 300
