@@ -27,7 +27,7 @@ Public Class Mainform
     Private Sub Country_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Country.KeyPress
         Dim nop As Integer = 0
         e.KeyChar = UCase(e.KeyChar)
-        ' Enter and Space also fall below 48, so they move focus and are still suppressed and
+        ' Enter and Space also fall below "0", so they move focus and are still suppressed and
         ' beeped.
         If Asc(e.KeyChar) = Keys.Enter Then
             RefPX.Focus()
@@ -38,10 +38,10 @@ Public Class Mainform
         If Asc(e.KeyChar) > Asc("Z") Then
             nop = nop + 1
         End If
-        If Asc(e.KeyChar) < 48 And Asc(e.KeyChar) <> Keys.Back Then
+        If Asc(e.KeyChar) < Asc("0") And Asc(e.KeyChar) <> Keys.Back Then
             nop = nop + 1
         End If
-        If Asc(e.KeyChar) > 57 And Asc(e.KeyChar) < 65 Then
+        If Asc(e.KeyChar) > Asc("9") And Asc(e.KeyChar) < Asc("A") Then
             nop = nop + 1
         End If
         If nop > 0 Then
@@ -115,9 +115,9 @@ Public Class Mainform
         j = 0
         For i = 1 To Len(EgyebCallSign.Text)
             sjel = Mid$(EgyebCallSign.Text, i, 1)
-            ' Codes below 58 include digits and "/", and the call must contain at least one of
+            ' Codes up to "9" include digits and "/", and the call must contain at least one of
             ' them.
-            If Asc(sjel) < 58 Then k = 1 Else k = 0
+            If Asc(sjel) <= Asc("9") Then k = 1 Else k = 0
             j = j + k
         Next
         If j <= 0 Then
@@ -196,8 +196,8 @@ Public Class Mainform
             Exit Sub
         End If
         iResponse = MsgBox(YourCall & " on " & Country.Text & " / " & RefPX.Text & " - " & RefSX.Text & vbCrLf & "Right?", vbOKCancel, "Message")
-        ' MsgBox returns 1 for OK and 2 for Cancel; anything but OK resets the form.
-        If iResponse > 1 Then
+        ' Anything but OK resets the form.
+        If iResponse <> MsgBoxResult.OK Then
             Call ClearAll()
             Exit Sub
         End If
