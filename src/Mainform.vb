@@ -98,7 +98,7 @@ Public Class Mainform
         End If
     End Sub
     Private Sub SetEgyebCallsign()
-        Dim i, j, k As Integer
+        Dim i, j As Integer
         Dim sjel As String
         If EgyebCallSign.Text = "" Then
             Beep()
@@ -117,8 +117,7 @@ Public Class Mainform
             sjel = Mid$(EgyebCallSign.Text, i, 1)
             ' Codes up to "9" include digits and "/", and the call must contain at least one of
             ' them.
-            If Asc(sjel) <= Asc("9") Then k = 1 Else k = 0
-            j = j + k
+            If Asc(sjel) <= Asc("9") Then j = j + 1
         Next
         If j <= 0 Then
             Beep()
@@ -207,10 +206,9 @@ Public Class Mainform
         OpenAdiDialog.FileName = "ADI files"
         Sotanum = 1
         Separator = vbTab
-        DString = ""
         If OpenAdiDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
             ProgressBar1.Visible = True
-            DString = DString & OpenAdiDialog.FileName
+            DString = OpenAdiDialog.FileName
             Me.Cursor = Cursors.WaitCursor
         Else
             MessageBox.Show("Nem választottál file-t :(", "File converter", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -235,11 +233,7 @@ Public Class Mainform
         Next
         PString = RefPX.Text & RefSX.Text
         For i = 1 To Len(PString)
-            Mid(PString, i, 1) = LCase((Mid(PString, i, 1)))
-        Next
-        PString = RefPX.Text & RefSX.Text
-        For i = 1 To Len(PString)
-            Mid(PString, i, 1) = LCase((Mid(PString, i, 1)))
+            Mid(PString, i, 1) = LCase(Mid(PString, i, 1))
         Next
         ' "/" becomes "_" and everything is lowercased, so AB1CD/P on XY-123 gives
         ' "ab1cd_p_xy123.txt" in the current directory.
